@@ -1,0 +1,6 @@
+''' <summary>
+''' Tabs, labels and the read-only licence text are built in InitializeComponent.
+''' </summary>
+Public Class HelpPage
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SensorData As GroupBox
+    Friend WithEvents TempUnits As ComboBox
+    Friend WithEvents PressureLabel As Label
+    Friend WithEvents TempBlueLabel As Label
+    Friend WithEvents FamilyCmboBox As ComboBox
+    Friend WithEvents comportselect As System.Windows.Forms.ComboBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents SaveFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolTips As System.Windows.Forms.ToolTip
+    Friend WithEvents UpdateInterval As System.Windows.Forms.NumericUpDown
+    Friend WithEvents HelpBtn As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents FileName As System.Windows.Forms.Label
+    Friend WithEvents DateUpDn As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TimeUpDn As System.Windows.Forms.DateTimePicker
+    Friend WithEvents MinutesUpDn As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SamplesUpDn As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TimeStop As System.Windows.Forms.RadioButton
+    Friend WithEvents MinutesStop As System.Windows.Forms.RadioButton
+    Friend WithEvents SamplesStop As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ArchiveTime As System.Windows.Forms.RadioButton
+    Friend WithEvents ArchiveEachSample As System.Windows.Forms.RadioButton
+    Friend WithEvents RecordBtn As System.Windows.Forms.Label
+    Friend WithEvents StopBtn As System.Windows.Forms.Label
+    Friend WithEvents AddressDropDn As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents multRead As System.Windows.Forms.RadioButton
+    Friend WithEvents singleRead As System.Windows.Forms.RadioButton
+    Friend WithEvents updateTimer As System.Windows.Forms.Timer
+    Friend WithEvents WriteTimer As System.Windows.Forms.Timer
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents chart As System.Windows.Forms.Button
+    Friend WithEvents ManualStop As System.Windows.Forms.RadioButton
+    Friend WithEvents PressureUnits As System.Windows.Forms.ComboBox
+    Public WithEvents saveDateName As System.Windows.Forms.Button
+    Friend WithEvents updateScreen As System.Windows.Forms.Timer
+    Friend WithEvents ScrollGraph As System.Windows.Forms.Button
+    Friend WithEvents AvgBox As System.Windows.Forms.Panel
+    Friend WithEvents AvgSamplesCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TareButton As System.Windows.Forms.Button
+    Friend WithEvents AverageSamplesTxt As NumericUpDown
+    Friend WithEvents RecWindowHide As Button
+    Friend WithEvents onTopCheck As CheckBox
+End Class
