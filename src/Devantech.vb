@@ -109,6 +109,12 @@ Public Class Devantech
         data(2) = &H0
         data(3) = CType(getIt, Byte)
         dtech.Write(data, 0, 4)
+        ' The reply (module id 7 first) overwrites the command; a port that does not answer
+        ' leaves data(0) at &H5A.
+        Try
+            dtech.Read(data, 0, getIt)
+        Catch ex As TimeoutException
+        End Try
         If data(0) = &H7 Then areYouUSBISS = True
         closePort()
 

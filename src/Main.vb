@@ -100,6 +100,10 @@ Partial Public Class Main
 
     Private PressureUnitSelection As Integer
     Private showRecWindow As Boolean = True
+    ''' <summary>
+    ''' The client height to restore when the recording section is shown again.
+    ''' </summary>
+    Private recWindowHeight As Integer
 
     Public PID As UInt16
     Public VID As UInt16
