@@ -566,7 +566,7 @@ Partial Public Class Main
             shown = averageSample(shown)
             PressureLabel.Text = shown.ToString("0.000") & " " & pressureDisplayUnits(PressureUnitSelection)
         End If
-        If Application.OpenForms("DemoForm1") IsNot Nothing Then DemoForm1.PressureLabel1.Text = PressureLabel.Text
+        If Application.OpenForms.OfType(Of DemoForm1).Any() Then DemoForm1.PressureLabel1.Text = PressureLabel.Text
     End Sub
 
     ''' <summary>

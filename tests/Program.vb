@@ -110,6 +110,7 @@ Public Class Program
                 Form.AvgSamplesCheckBox.Checked = False
                 Form.PressureUnits.SelectedIndex = 0
                 Form.TempUnits.SelectedIndex = 0
+                Form.Show()
             End Sub)
     End Sub
 
@@ -163,11 +164,12 @@ Public Class Program
 
     ''' <summary>Runs action with the stand-in's port out of the list of serial ports.</summary>
     Public Shared Sub WithoutStandIn(action As Action)
-        File.Move("/dev/ttyUSB-COM7", "/tmp/ttyUSB-COM7")
+        ' Renamed within /dev, so that the link itself moves.
+        File.Move("/dev/ttyUSB-COM7", "/dev/hidden-COM7")
         Try
             action()
         Finally
-            File.Move("/tmp/ttyUSB-COM7", "/dev/ttyUSB-COM7")
+            File.Move("/dev/hidden-COM7", "/dev/ttyUSB-COM7")
         End Try
     End Sub
 End Class

@@ -12,8 +12,6 @@ Public Class ReadingTests
 
     <Fact>
     Public Sub PortChoiceOffersItsSeriesFamiliesAndAddresses()
-        program.Run(Sub() program.Form.comportselect.SelectedItem = "/dev/ttyUSB-COM7")
-        Assert.Equal({"Select SoldaVik Family", "Custom", "Custom Set Up"}, Items(program.Form.FamilyCmboBox))
         program.Run(Sub() program.Form.comportselect.SelectedItem = "miniPek 1420")
         Assert.Equal(10, Items(program.Form.FamilyCmboBox).Count)
         Assert.Equal(7, Items(program.Form.FamilyCmboBox).Where(Function(f) f.StartsWith("1420")).Count)
@@ -21,6 +19,8 @@ Public Class ReadingTests
         program.Run(Sub() program.Form.comportselect.SelectedItem = "miniPek 1510")
         Assert.Equal(7, Items(program.Form.FamilyCmboBox).Where(Function(f) f.StartsWith("1510")).Count)
         Assert.Equal({"Address 0x28"}, Items(program.Form.AddressDropDn))
+        program.Run(Sub() program.Form.comportselect.SelectedItem = "/dev/ttyUSB-COM7")
+        Assert.Equal({"Select SoldaVik Family", "Custom", "Custom Set Up"}, Items(program.Form.FamilyCmboBox))
     End Sub
 
     <Fact>

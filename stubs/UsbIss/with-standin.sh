@@ -10,6 +10,7 @@ gcc -shared -fPIC -o bin/ptyfix.so ptyfix.c -ldl
 cd ../..
 exec unshare -m sh -c '
   mount --bind /dev/null /dev/ttyS0
+  rm -f /dev/ttyUSB-COM7
   socat PTY,link=/dev/ttyUSB-COM7,raw,echo=0 EXEC:"mono stubs/UsbIss/bin/out/UsbIss.exe ${STANDIN_PRESSURE:-8192} ${STANDIN_TEMPERATURE:-600} ${STANDIN_ADDRESS:-0x28}" &
   standin=$!
   sleep 1
