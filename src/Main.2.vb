@@ -555,8 +555,10 @@ Partial Public Class Main
             PressureLabel.Text = "Not Found"
         ElseIf PressureUnits.Text = "Raw (hex)" Then
             PressureLabel.Text = Hex(dataIn.pressure) & pressureDisplayUnits(PressureUnitSelection)
+            shown = dataIn.pressure
         ElseIf PressureUnits.Text = "Raw(decimal)" Then
             PressureLabel.Text = dataIn.pressure & pressureDisplayUnits(PressureUnitSelection)
+            shown = dataIn.pressure
         Else
             If PressureUnits.Text = "Flow (150Pa Only)" Then
                 shown = Flow.CFM(ConvertForGraphics(dataIn.pressure, "Pascal"))
@@ -567,7 +569,31 @@ Partial Public Class Main
             PressureLabel.Text = shown.ToString("0.000") & " " & pressureDisplayUnits(PressureUnitSelection)
         End If
         If Application.OpenForms.OfType(Of DemoForm1).Any() Then DemoForm1.PressureLabel1.Text = PressureLabel.Text
+        For Each graph As GraphForm In {lineGraph, barGraph}
+            If dataIn.Status <> -1 And graph IsNot Nothing AndAlso Not graph.IsDisposed Then graph.AddReading(shown, pressureDisplayUnits(PressureUnitSelection))
+        Next
     End Sub
+
+    Private Sub ScrollGraph_Click(sender As Object, e As EventArgs) Handles ScrollGraph.Click
+        lineGraph = toggleGraph(lineGraph, False)
+    End Sub
+
+    Private Sub chart_Click(sender As Object, e As EventArgs) Handles chart.Click
+        barGraph = toggleGraph(barGraph, True)
+    End Sub
+
+    ''' <summary>
+    ''' Closes the graph if it is open, else opens a new one; returns the one open, if any.
+    ''' </summary>
+    Private Function toggleGraph(graph As GraphForm, bar As Boolean) As GraphForm
+        If graph IsNot Nothing AndAlso Not graph.IsDisposed Then
+            graph.Close()
+            Return Nothing
+        End If
+        graph = New GraphForm(bar)
+        graph.Show()
+        Return graph
+    End Function
 
     ''' <summary>
     ''' With Average Samples on, the mean of the last AverageSamplesTxt values shown.

@@ -104,6 +104,8 @@ Partial Public Class Main
     ''' The client height to restore when the recording section is shown again.
     ''' </summary>
     Private recWindowHeight As Integer
+    Private lineGraph As GraphForm
+    Private barGraph As GraphForm
 
     Public PID As UInt16
     Public VID As UInt16
