@@ -146,6 +146,15 @@ Public Class Program
         dialog.BeginInvoke(New Action(AddressOf dialog.Savebtn.PerformClick))
     End Sub
 
+    ''' <summary>Multiple Reads every 100 ms: Start.</summary>
+    Public Sub StartMultipleReads()
+        Run(Sub()
+                Form.multRead.Checked = True
+                Form.UpdateInterval.Value = 100
+                Form.Button1.PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>Single Read: one click on Start, and the pressure and temperature shown.</summary>
     Public Function ReadOnce() As String
         Return Run(Function()

@@ -56,11 +56,7 @@ Public Class ReadingTests
     <Fact>
     Public Sub MultipleReadsReadOnEveryTickWithTheSetUpLocked()
         program.UseStandInWithCustom01()
-        program.Run(Sub()
-                        program.Form.multRead.Checked = True
-                        program.Form.UpdateInterval.Value = 100
-                        program.Form.Button1.PerformClick()
-                    End Sub)
+        program.StartMultipleReads()
         Program.Wait(800)
         Assert.Equal({"0.500 psi", "Stop", "False"}, program.Run(Function() {program.Form.PressureLabel.Text, program.Form.Button1.Text, program.Form.comportselect.Enabled.ToString}))
         program.Run(Sub() program.Form.PressureLabel.Text = "")

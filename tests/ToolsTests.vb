@@ -34,12 +34,8 @@ Public Class ToolsTests
     <Fact>
     Public Sub DemoModeShowsTheLivePressure()
         program.UseStandInWithCustom01()
-        program.Run(Sub()
-                        program.Form.multRead.Checked = True
-                        program.Form.UpdateInterval.Value = 100
-                        program.Form.Button1.PerformClick()
-                        program.Form.DemoBTN.PerformClick()
-                    End Sub)
+        program.StartMultipleReads()
+        program.Run(Sub() program.Form.DemoBTN.PerformClick())
         Program.Wait(600)
         Dim demo As WeltaLia.DemoForm1 = program.Run(Function() Application.OpenForms.OfType(Of WeltaLia.DemoForm1).Single())
         Assert.Equal({"True", "False", "0.500 psi"}, program.Run(Function() {demo.Visible.ToString, program.Form.Visible.ToString, demo.PressureLabel1.Text}))
