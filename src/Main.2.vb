@@ -345,7 +345,7 @@ Partial Public Class Main
         archiveChecker()
     End Sub
 
-    Private Sub ReadTypeBox_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ReadTypeBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ReadTypeBox.SelectedIndexChanged
         ' When reads(1) is selected, temperature controls are disabled. An empty read type falls
         ' back to reads(1).
         If ReadTypeBox.Text = reads(1) Then

@@ -5,6 +5,8 @@ Public Class StartTests
         Assert.True(program.Run(Function() program.Form.Visible))
         Assert.Equal("SoldaVik Eval Software", program.Run(Function() program.Form.Text))
         Assert.Contains("/dev/ttyUSB-COM7", program.Run(Function() program.Form.comportselect.Items.Cast(Of String).ToList()))
+        ' The read type, Four Byte Read, returns temperature: its display is enabled.
+        Assert.True(program.Run(Function() program.Form.TempBlueLabel.Enabled))
     End Sub
 
     <Fact>
