@@ -58,7 +58,7 @@ Public Class Devantech
             Main.Enabled = False
             MsgBox("Device Read Error", MsgBoxStyle.ApplicationModal)
             Main.Enabled = True
-            Main.button1Manager()
+            If Not Main.singleRead.Checked Then Main.button1Manager()
             Main.comportFinder()
             Main.enableButton1()
 
@@ -74,7 +74,7 @@ Public Class Devantech
             Catch ex As Exception
                 Main.updateTimer.Dispose()
                 MsgBox("Device Read Error", MsgBoxStyle.ApplicationModal)
-                Main.button1Manager()
+                If Not Main.singleRead.Checked Then Main.button1Manager()
                 Return False
             End Try
         Next

@@ -108,6 +108,13 @@ Public Class ReadingTests
     Public Sub AddressWithoutAnswerShowsDeviceReadErrorAndStopsReading()
         program.UseStandInWithCustom01()
         Dim answered As New List(Of String)
+        ' Single Read: one message box, and no further reading after it.
+        program.Run(Sub() program.Form.AddressDropDn.SelectedItem = "Address 0x38")
+        program.Run(Sub() program.Form.Button1.PerformClick(), Sub(f) Program.CloseMessageBox(f, answered))
+        Assert.Single(answered)
+        program.Run(Sub() program.Form.AddressDropDn.SelectedItem = "Address 0x28")
+        Assert.Equal("0.500 psi 8.6°C", program.ReadOnce())
+        answered.Clear()
         program.Run(Sub()
                         program.Form.multRead.Checked = True
                         program.Form.AddressDropDn.SelectedItem = "Address 0x38"
