@@ -39,9 +39,9 @@ Public Class Devantech
     ''' </summary>
     Public Function standardReadData(byteCount As Integer, address As Integer)
         standardReadData = False
-        If dtech.IsOpen = False Then dtech.Open()
 
         Try
+            If dtech.IsOpen = False Then dtech.Open()
 
             data(0) = &H55
             ' Example: partAddress 40 gives 81 here, and 80 for a write.

@@ -263,6 +263,10 @@ Partial Public Class Main
                 Next
                 If didRead = True Then
                     decodeFrame(dataIn, data, readValue, 192)
+                Else
+                    ' A failed read decodes as one, as a short miniPek reply does, so that no
+                    ' earlier reading is shown or tared again.
+                    decodeFrame(dataIn, data, 0, 192)
                 End If
             Else
                 getPressureUSB(dataIn)

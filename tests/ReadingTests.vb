@@ -112,6 +112,7 @@ Public Class ReadingTests
         program.Run(Sub() program.Form.AddressDropDn.SelectedItem = "Address 0x38")
         program.Run(Sub() program.Form.Button1.PerformClick(), Sub(f) Program.CloseMessageBox(f, answered))
         Assert.Single(answered)
+        Assert.Equal("Not Found", program.Run(Function() program.Form.PressureLabel.Text))
         program.Run(Sub() program.Form.AddressDropDn.SelectedItem = "Address 0x28")
         Assert.Equal("0.500 psi 8.6°C", program.ReadOnce())
         answered.Clear()
@@ -128,6 +129,22 @@ Public Class ReadingTests
                     End Sub, Sub(f) Program.CloseMessageBox(f, answered))
         Assert.Single(answered)
         Assert.Equal("Start Reading", program.Run(Function() program.Form.Button1.Text))
+        ' The port gone before the first Start: its open error, then the read error, and reading
+        ' stops. Looking for the ports again, as at the start, closes the port.
+        program.Run(Sub() program.Form.comportFinder())
+        program.UseStandInWithCustom01()
+        answered.Clear()
+        Program.WithoutStandIn(Sub() program.Run(Sub()
+                                                     program.Form.multRead.Checked = True
+                                                     program.Form.Button1.PerformClick()
+                                                     Dim until As Date = Now.AddSeconds(5)
+                                                     While answered.Count < 2 And Now < until
+                                                         Application.DoEvents()
+                                                     End While
+                                                 End Sub, Sub(f) Program.CloseMessageBox(f, answered)))
+        Program.Wait(500)
+        Assert.Equal({2, "Start Reading"}, program.Run(Function() New Object() {answered.Count, program.Form.Button1.Text}))
+        program.Run(Sub() Program.Click(program.Form.comportselect))
     End Sub
 
     <Fact>
