@@ -25,9 +25,10 @@ Public Class DriverInstallForm
 
     Private Sub Button3_Click(sender As Object, e As System.EventArgs) Handles Button3.Click
         Dim success2 As Boolean = False
-        Dim resultstring As String = "LP Evaluation PCB has been found on: "
+        Dim resultstring As String = "No MULPEK Com Port Found"
         ' Probes each serial port in turn and stops at the first one that answers. Exceptions from
         ' a probe are swallowed.
+        success = False
         For Each sp As String In IO.Ports.SerialPort.GetPortNames
             Try
                 success = success2 Or success

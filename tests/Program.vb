@@ -181,4 +181,17 @@ Public Class Program
             File.Move("/dev/hidden-COM7", "/dev/ttyUSB-COM7")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Runs action with an empty /dev but for null, zero and the random devices, so that no
+    ''' serial port is listed.
+    ''' </summary>
+    Public Shared Sub WithoutSerialPorts(action As Action)
+        Process.Start("sh", "-c ""mkdir -p /tmp/nodev && mount -t tmpfs none /tmp/nodev && for d in null zero random urandom; do touch /tmp/nodev/$d && mount --bind /dev/$d /tmp/nodev/$d; done && mount --rbind /tmp/nodev /dev""").WaitForExit()
+        Try
+            action()
+        Finally
+            Process.Start("sh", "-c ""umount -l /dev && umount -l /tmp/nodev""").WaitForExit()
+        End Try
+    End Sub
 End Class

@@ -45,19 +45,20 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub CheckMulpekFindsTheStandInPort()
-        Dim found As String = Nothing
-        program.Run(Sub() WeltaLia.My.MyProject.Forms.DriverInstallForm.ShowDialog(),
-                    Sub(f)
-                        Dim check As WeltaLia.DriverInstallForm = TryCast(f, WeltaLia.DriverInstallForm)
-                        If check Is Nothing OrElse Not check.Visible Or found IsNot Nothing Then Return
-                        If check.Results.Text = "" Then
-                            check.Button3.PerformClick()
-                        Else
-                            found = check.Results.Text
-                            check.Button2.PerformClick()
-                        End If
-                    End Sub)
-        Assert.Equal("LP Evaluation Kit found on /dev/ttyUSB-COM7" & vbCr, found)
+        Dim search = Function()
+                         Dim found As String = Nothing
+                         program.Run(Sub() WeltaLia.My.MyProject.Forms.DriverInstallForm.ShowDialog(),
+                                     Sub(f)
+                                         Dim check As WeltaLia.DriverInstallForm = TryCast(f, WeltaLia.DriverInstallForm)
+                                         If check Is Nothing OrElse Not check.Visible Or found IsNot Nothing Then Return
+                                         check.Button3.PerformClick()
+                                         found = check.Results.Text
+                                         check.Button2.PerformClick()
+                                     End Sub)
+                         Return found
+                     End Function
+        Assert.Equal("LP Evaluation Kit found on /dev/ttyUSB-COM7" & vbCr, search())
+        Program.WithoutSerialPorts(Sub() Assert.Equal("No MULPEK Com Port Found", search()))
     End Sub
 
     ''' <summary>Closes the driver check with Close and Continue, noting that it opened.</summary>
