@@ -264,7 +264,7 @@ Module UnitConversion
 
         Main.FamilyCombo(15) = "1610-1P4G-1012-011 (-5 - 100 cmH20 Gauge)"
         Main.familyPressureHigh(15) = 1.43
-        Main.familyPressureLow(15) = -0.70112
+        Main.familyPressureLow(15) = -0.071117
         Main.familyPressureHighPercent(15) = 0.9
         Main.familyPressureLowPercent(15) = 0.1
 

@@ -19,6 +19,12 @@ Public Class ReadingTests
         program.Run(Sub() program.Form.comportselect.SelectedItem = "miniPek 1510")
         Assert.Equal(7, Items(program.Form.FamilyCmboBox).Where(Function(f) f.StartsWith("1510")).Count)
         Assert.Equal({"Address 0x28"}, Items(program.Form.AddressDropDn))
+        ' The -5 to 100 cmH2O family: 10 % of the 24-bit count is -5 cmH2O (-0.0711 psi).
+        program.Run(Sub()
+                        program.Form.comportselect.SelectedItem = "miniPek 1610"
+                        program.Form.FamilyCmboBox.SelectedItem = "1610-1P4G-1012-011 (-5 - 100 cmH20 Gauge)"
+                    End Sub)
+        Assert.Equal(-0.0711, program.Run(Function() WeltaLia.UnitConversion.RawToPSI(2 ^ 24 / 10)), 4)
         program.Run(Sub() program.Form.comportselect.SelectedItem = "/dev/ttyUSB-COM7")
         Assert.Equal({"Select SoldaVik Family", "Custom", "Custom Set Up"}, Items(program.Form.FamilyCmboBox))
     End Sub
