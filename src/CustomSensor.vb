@@ -222,6 +222,11 @@ Public Class CustomSensor
                 retVal = False
             End If
 
+            If highPercent < lowPercent Then
+                MessageBox.Show("High percent must be higher than the low percent", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                retVal = False
+            End If
+
             If Math.Max(highPercent, lowPercent) > 100 Then
                 MessageBox.Show("Maximum pressure percent can not be larger than 100%", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 retVal = False

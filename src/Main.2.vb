@@ -237,7 +237,7 @@ Partial Public Class Main
 
     Private Sub saveArchive()
         SaveFile.Title = "Save File"
-        SaveFile.Filter = "comma separated values(*.csv)|"
+        SaveFile.Filter = "comma separated values(*.csv)|*.csv"
         SaveFile.ShowDialog()
     End Sub
 

@@ -625,7 +625,7 @@ Partial Class Main
         '
         Me.NumericUpDown1.Location = New System.Drawing.Point(160, 60)
         Me.NumericUpDown1.Margin = New System.Windows.Forms.Padding(4)
-        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
         Me.NumericUpDown1.Name = "NumericUpDown1"
         Me.NumericUpDown1.Size = New System.Drawing.Size(61, 22)
         Me.NumericUpDown1.TabIndex = 12
