@@ -103,16 +103,16 @@ Public Class Devantech
         ' ignoreError True stops a failing probe port from showing a message box.
         openPort(comport, True)
         areYouUSBISS = False
-        Dim getIt As Integer = 3
+        Dim replyLength As Integer = 3
         data(0) = &H5A
         data(1) = &H1
         data(2) = &H0
-        data(3) = CType(getIt, Byte)
+        data(3) = CType(replyLength, Byte)
         dtech.Write(data, 0, 4)
         ' The reply (module id 7 first) overwrites the command; a port that does not answer
         ' leaves data(0) at &H5A.
         Try
-            dtech.Read(data, 0, getIt)
+            dtech.Read(data, 0, replyLength)
         Catch ex As TimeoutException
         End Try
         If data(0) = &H7 Then areYouUSBISS = True

@@ -140,7 +140,7 @@ Partial Public Class Main
         Button1.Enabled = selectedComPort And selectedFamily And famNotEmpty And readNotEmpty And addNotEmpty
     End Sub
 
-    Private Sub FamlyCmboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles FamilyCmboBox.SelectedIndexChanged
+    Private Sub FamilyCmboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles FamilyCmboBox.SelectedIndexChanged
         ' Mono's ComboBox raises this when an item before the selection is removed; the
         ' placeholder's removal in familyComboChanger is no new choice.
         If notblock = False Then Exit Sub
@@ -196,7 +196,7 @@ Partial Public Class Main
         archivestop()
     End Sub
 
-    Private Sub StopNever_CheckedChanged(sender As Object, e As EventArgs) Handles ManualStop.CheckedChanged
+    Private Sub ManualStop_CheckedChanged(sender As Object, e As EventArgs) Handles ManualStop.CheckedChanged
         archivestop()
     End Sub
 
@@ -396,7 +396,7 @@ Partial Public Class Main
         recording = True
         RecWindowHide.Enabled = False
 
-        checkbox()
+        enableRecordingChoices()
 
         ' Recording counts from 1, while starting continuous reading resets the count to 0.
         sampleCount = 1
@@ -431,7 +431,7 @@ Partial Public Class Main
         StopBtn.Visible = False
         ' RecWindowHide stays disabled for the whole recording and is re-enabled here.
         recording = False
-        checkbox()
+        enableRecordingChoices()
         WriteTimer.Enabled = False
         RecWindowHide.Enabled = True 'restores disabled memory buttons upon stop button push
     End Sub
@@ -703,7 +703,7 @@ Partial Public Class Main
     ''' <summary>
     ''' The recording choices cannot change while recording.
     ''' </summary>
-    Private Sub checkbox()
+    Private Sub enableRecordingChoices()
         Panel1.Enabled = Not recording
         Panel2.Enabled = Not recording
     End Sub

@@ -5,7 +5,7 @@ Public Class SaveMe
     Public Sub saveDataToDisk(ByVal fileName As String, ByVal data As String)
 
         Dim writeData As String = ""
-        Dim bool As Boolean
+        Dim append As Boolean
         Dim dateString As String = Now.ToString
         Dim commaString As Char = ","
         Dim dateString2 As String = Now.Date.ToString
@@ -15,22 +15,22 @@ Public Class SaveMe
         path = fileName
         If Main.showTemp Then
             If Not FileIO.FileSystem.FileExists(path) Then 'build the header if needed
-                bool = False
+                append = False
                 writeData = "Date" + commaString.ToString + "Time" + commaString.ToString + "Pressure" + commaString.ToString +
                             "Units" + commaString.ToString + "Temperature" + commaString.ToString + "Units" + commaString.ToString + "Byte0" + commaString.ToString + "Byte1" + commaString.ToString + "Byte2" + commaString.ToString + "Byte3" + commaString.ToString +
                             vbCr + data + vbCr
             Else 'no header
-                bool = True 'append to text file
+                append = True 'append to text file
                 writeData = data + vbCrLf 'append the data to be saved to disk
             End If
         Else 'no temp in header
             If Not FileIO.FileSystem.FileExists(path) Then 'build the header if needed
-                bool = False
+                append = False
                 writeData = "Date" + commaString.ToString + "Time" + commaString.ToString + "Pressure" + commaString.ToString +
                             "Units" + commaString.ToString + "Byte0 (decimal)" + commaString.ToString + "Byte1 (decimal)" + commaString.ToString + "Raw (byte0 * Shifted - Byte1)" + commaString.ToString +
                             vbCr + data + vbCr
             Else 'no header
-                bool = True 'append to text file
+                append = True 'append to text file
                 writeData = data + vbCrLf 'append the data to be saved to disk
             End If
         End If
@@ -39,9 +39,9 @@ Public Class SaveMe
 ' same write.
 Start: Try
 
-            ' When bool is False the file is created or overwritten with the header; when True the
+            ' When append is False the file is created or overwritten with the header; when True the
             ' row is appended.
-            FileIO.FileSystem.WriteAllText(path, writeData, bool)
+            FileIO.FileSystem.WriteAllText(path, writeData, append)
 
         Catch
             ' Timers are stopped while the dialog is open so no further write or update fires
