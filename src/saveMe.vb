@@ -6,28 +6,20 @@ Public Class SaveMe
 
         Dim writeData As String = ""
         Dim append As Boolean
-        Dim dateString As String = Now.ToString
-        Dim commaString As Char = ","
-        Dim dateString2 As String = Now.Date.ToString
-        Dim path As String
-        Dim temp As String
 
-        path = fileName
         If Main.showTemp Then
-            If Not FileIO.FileSystem.FileExists(path) Then 'build the header if needed
+            If Not FileIO.FileSystem.FileExists(fileName) Then 'build the header if needed
                 append = False
-                writeData = "Date" + commaString.ToString + "Time" + commaString.ToString + "Pressure" + commaString.ToString +
-                            "Units" + commaString.ToString + "Temperature" + commaString.ToString + "Units" + commaString.ToString + "Byte0" + commaString.ToString + "Byte1" + commaString.ToString + "Byte2" + commaString.ToString + "Byte3" + commaString.ToString +
+                writeData = "Date,Time,Pressure,Units,Temperature,Units,Byte0,Byte1,Byte2,Byte3," +
                             vbCr + data + vbCr
             Else 'no header
                 append = True 'append to text file
                 writeData = data + vbCrLf 'append the data to be saved to disk
             End If
         Else 'no temp in header
-            If Not FileIO.FileSystem.FileExists(path) Then 'build the header if needed
+            If Not FileIO.FileSystem.FileExists(fileName) Then 'build the header if needed
                 append = False
-                writeData = "Date" + commaString.ToString + "Time" + commaString.ToString + "Pressure" + commaString.ToString +
-                            "Units" + commaString.ToString + "Byte0 (decimal)" + commaString.ToString + "Byte1 (decimal)" + commaString.ToString + "Raw (byte0 * Shifted - Byte1)" + commaString.ToString +
+                writeData = "Date,Time,Pressure,Units,Byte0 (decimal),Byte1 (decimal),Raw (byte0 * Shifted - Byte1)," +
                             vbCr + data + vbCr
             Else 'no header
                 append = True 'append to text file
@@ -41,7 +33,7 @@ Start: Try
 
             ' When append is False the file is created or overwritten with the header; when True the
             ' row is appended.
-            FileIO.FileSystem.WriteAllText(path, writeData, append)
+            FileIO.FileSystem.WriteAllText(fileName, writeData, append)
 
         Catch
             ' Timers are stopped while the dialog is open so no further write or update fires
