@@ -169,8 +169,8 @@ Public Class CustomSensor
         Main.CustPressLow = Convert.ToDouble(TextBox1.Text)
         Main.CustPressHigh = Convert.ToDouble(TextBox2.Text)
         ' Percents are stored as fractions, so "10" becomes 0.1.
-        Main.custPercentLow = Convert.ToDouble(TextBox4.Text / 100)
-        Main.custPercentHigh = Convert.ToDouble(TextBox3.Text / 100)
+        Main.custPercentLow = TextBox4.Text / 100
+        Main.custPercentHigh = TextBox3.Text / 100
         Me.Close()
         Me.Dispose()
     End Sub
@@ -179,8 +179,8 @@ Public Class CustomSensor
         TextBox1.Text = Main.CustPressLow
         TextBox2.Text = Main.CustPressHigh
         ' Turns the stored fraction back into a clamped percent.
-        TextBox4.Text = minMax(Convert.ToDouble(Main.custPercentLow * 100)).ToString
-        TextBox3.Text = minMax(Convert.ToDouble(Main.custPercentHigh * 100)).ToString
+        TextBox4.Text = minMax(Main.custPercentLow * 100)
+        TextBox3.Text = minMax(Main.custPercentHigh * 100)
         Me.Update()
         ' drawBox is only right after both calls have run.
         changeHigh()
@@ -199,7 +199,7 @@ Public Class CustomSensor
         Dim min As Double = 0 'smallest it can be is 0
         Dim max As Double = 100 'biggest it can be is 100%
 
-        Dim temp As Double = Convert.ToDouble(innie)
+        Dim temp As Double = innie
         temp = Math.Min(max, temp)
         temp = Math.Max(min, temp)
         Return temp.ToString

@@ -107,7 +107,7 @@ Public Class Devantech
         data(0) = &H5A
         data(1) = &H1
         data(2) = &H0
-        data(3) = CType(replyLength, Byte)
+        data(3) = replyLength
         dtech.Write(data, 0, 4)
         ' The reply (module id 7 first) overwrites the command; a port that does not answer
         ' leaves data(0) at &H5A.

@@ -38,7 +38,7 @@ Public Class DriverInstallForm
             Catch
             End Try
             If success Then
-                resultstring = "LP Evaluation Kit found on " + sp.ToString + vbCr
+                resultstring = "LP Evaluation Kit found on " + sp + vbCr
                 Exit For
             Else
                 resultstring = "No MULPEK Com Port Found"

@@ -181,8 +181,7 @@ Public Class MCP2221_CLASS
             failNotSetUP()
             Dim address_object As New MCP2221IO.I2cAddress(address)
 
-            writeBytes.Add(New Byte())
-            writeBytes(0) = data
+            writeBytes.Add(data)
 
             mcp2221Device.I2cWriteData(address_object, writeBytes)
 

@@ -8,11 +8,7 @@ Partial Public Class Main
 
 
     Private Sub comportselect_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comportselect.SelectedIndexChanged
-        Dim comboCount As Integer = comportselect.Items.Count
-        Dim comboText As String = comportselect.Text
-        Dim containsCOM As Boolean = comportselect.Text.Contains("COM")
-
-        If containsCOM = True Then
+        If comportselect.Text.Contains("COM") Then
             comport = comportselect.Text
             ' The placeholder is removed once a real port is chosen, so it cannot be picked again.
             comportselect.Items.Remove("Pick An Eligible Port")
@@ -22,8 +18,7 @@ Partial Public Class Main
         ElseIf comportselect.Text.Contains(NewPek) Then
             ' Any handle but -1 sends reads through getPressureUSB.
             USBHandle = 0
-            Dim PekExists As Boolean = NewPekQuery()
-            If PekExists = True Then
+            If NewPekQuery() Then
                 comportselect.Items.Remove("Pick An Eligible Port")
             End If
         ElseIf comportselect.Text.Contains("Show Only SoldaVik Com Ports") Then
@@ -253,7 +248,7 @@ Partial Public Class Main
         Try
             ' -1 marks the COM-port path and is set when a COM port is chosen. Any other handle
             ' sends the read through getPressureUSB instead.
-            If USBHandle.ToString() = "-1" Then  'USBHandle is -1 if you're using a com port. 
+            If USBHandle = -1 Then  'USBHandle is -1 if you're using a com port. 
                 If usbToI2c.isOpen() = False Then
                     usbToI2c.openPort(comport, False)
                 End If
@@ -295,7 +290,6 @@ Partial Public Class Main
     Public Sub button1Manager()
         Dim Stop1 As String = "Stop"
         Dim Start1 As String = "Start Reading"
-        Dim Button1Text As String = Button1.Text
 
         chart.Enabled = True
 
@@ -444,10 +438,8 @@ Partial Public Class Main
     End Sub
 
     Private Function byteReadConv() As Integer
-        Dim readValue As Integer
         ' Offset by one: with no selection, SelectedIndex is -1 and readValues(0) is used.
-        readValue = readValues(ReadTypeBox.SelectedIndex + 1)
-        Return readValue
+        Return readValues(ReadTypeBox.SelectedIndex + 1)
 
     End Function
 
